@@ -55,10 +55,10 @@ Public Class FormTests
     End Function
 
     Private Function MakeFile(name As String, lines As Integer, changeEvery As Integer) As String
-        Dim file = Path.Combine(folder, name)
-        System.IO.File.WriteAllLines(file, Enumerable.Range(0, lines).Select(
+        Dim made = Path.Combine(folder, name)
+        File.WriteAllLines(made, Enumerable.Range(0, lines).Select(
             Function(i) If(i Mod changeEvery = 0, "changed line " & i, "line " & i & " of the program")))
-        Return file
+        Return made
     End Function
 
     Private Sub FillFields(source As String, target As String)
@@ -94,10 +94,10 @@ Public Class FormTests
                          library & " x64 DLL Main Proc was successfuly located",
                          Find(Of TextBox)("txtBox" & library & "_Status").Text)
         Next
-        Assert.Contains("SecureDECODE_SDK_DLL_x64.dll", System.IO.File.ReadAllText("/proc/self/maps"))
+        Assert.Contains("SecureDECODE_SDK_DLL_x64.dll", File.ReadAllText("/proc/self/maps"))
 
         form.Close()
-        Dim mapped = System.IO.File.ReadAllText("/proc/self/maps")
+        Dim mapped = File.ReadAllText("/proc/self/maps")
         Assert.DoesNotContain("SecureENCODE_SDK_DLL_x64.dll", mapped)
         Assert.DoesNotContain("SecureDECODE_SDK_DLL_x64.dll", mapped)
     End Sub
@@ -135,18 +135,18 @@ Public Class FormTests
     <Fact>
     Public Sub EncodeThenDecode_RebuildsTargetFromSourceAndDelta()
         Dim target = MakeFile("new.txt", 20000, 97)
-        Dim original = System.IO.File.ReadAllBytes(target)
+        Dim original = File.ReadAllBytes(target)
         FillFields(MakeFile("old.txt", 20000, 101), target)
 
         Assert.Equal("Done!: SecureENCODE Action result: 0", ClickForMessage("Button_SecureENCODE"))
-        Assert.True(System.IO.File.Exists(target & ".secureDelta"))
+        Assert.True(File.Exists(target & ".secureDelta"))
         Assert.Equal(100, Find(Of ProgressBar)("ctrlProgressBar_Action").Value)
         Assert.Equal(100, Find(Of ProgressBar)("ctrlProgressBar_Main").Value)
 
-        System.IO.File.Delete(target)
+        File.Delete(target)
         Find(Of ProgressBar)("ctrlProgressBar_Main").Value = 0
         Assert.Equal("Done!: SecureDECODE Action result: 0", ClickForMessage("Button_Decode"))
-        Assert.Equal(original, System.IO.File.ReadAllBytes(target))
+        Assert.Equal(original, File.ReadAllBytes(target))
         Assert.Equal(100, Find(Of ProgressBar)("ctrlProgressBar_Main").Value)
     End Sub
 
@@ -157,9 +157,9 @@ Public Class FormTests
         Assert.Equal("Done!: SecureENCODE Action result: 0", ClickForMessage("Button_SecureENCODE"))
 
         Find(Of TextBox)("SourceFile_textBox").Text = MakeFile("other.txt", 2000, 3)
-        System.IO.File.Delete(target)
+        File.Delete(target)
         Assert.Equal("Done!: SecureDECODE Action result: -5", ClickForMessage("Button_Decode"))
-        Assert.False(System.IO.File.Exists(target))
+        Assert.False(File.Exists(target))
     End Sub
 
     <Fact>
