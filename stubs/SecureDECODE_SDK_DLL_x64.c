@@ -64,11 +64,8 @@ int SecureDELTA_SDK_SecureDECODE_Main_(sd_decode_param *p)
         if (ZSTD_isError(left) || (in.pos == 0 && left != 0))
             goto end;
         done += in.pos;
-        if (p->use_callback) {
-            sd_callback_struct progress = { SD_SDK_DECODE_NO_ERROR_, 0, 100.0 * done / frame_size, 0 };
-            progress.uint_main_progress_indicator = (uint32_t)progress.dbl_operation_progress_indicator;
-            p->callback_function(progress, p->callback_p_user_data, p->callback_user_hwnd);
-        }
+        if (p->use_callback)
+            p->callback_function(sd_progress(done, frame_size), p->callback_p_user_data, p->callback_user_hwnd);
     }
     if (left == 0 && out.pos == target_size
         && write_path_field(p->new_targetfile_path, "", 0, target, out.pos))

@@ -69,13 +69,8 @@ int SecureDELTA_SDK_SecureENCODE_Main_(sd_encode_param *p)
         if (ZSTD_isError(left))
             goto end;
         done += in.size;
-        if (p->use_callback) {
-            sd_callback_struct progress = { SD_SDK_ENCODE_NO_ERROR_, 0, 100.0, 100 };
-            if (target_size)
-                progress.dbl_operation_progress_indicator = 100.0 * done / target_size;
-            progress.uint_main_progress_indicator = (uint32_t)progress.dbl_operation_progress_indicator;
-            p->callback_function(progress, p->callback_p_user_data);
-        }
+        if (p->use_callback)
+            p->callback_function(sd_progress(done, target_size), p->callback_p_user_data);
     } while (done < target_size);
 
     memcpy(header.magic, SD_DELTA_MAGIC, sizeof header.magic);

@@ -31,6 +31,14 @@ typedef struct {
 /* Both libraries work in steps of this many bytes and report progress after each. */
 #define SD_STEP (64 * 1024)
 
+/* The callback structure for done of total bytes: both progress indicators run from 0 to 100. */
+static inline sd_callback_struct sd_progress(size_t done, size_t total)
+{
+    sd_callback_struct progress = { 0, 0, total ? 100.0 * done / total : 100.0, 0 };
+    progress.uint_main_progress_indicator = (uint32_t)progress.dbl_operation_progress_indicator;
+    return progress;
+}
+
 /* Writes the UTF-16LE string at in (at most max_chars characters, or up to its zero) into out
  * as UTF-8, zero ended, and returns its length. A string too long for out is cut. */
 static inline size_t utf16_to_utf8(const uint8_t *in, size_t max_chars, char *out, size_t out_size)
