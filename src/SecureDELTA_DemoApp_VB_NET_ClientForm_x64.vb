@@ -42,6 +42,12 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
     Dim SecureDECODE_DLL_Path_ As String = "SecureDECODE_SDK_DLL_x64.dll"
     Dim SecureDECODE_DLL_Main_Function_ As String = "SecureDELTA_SDK_SecureDECODE_Main_"
 
+    ''' <summary>
+    ''' True while a native encode or decode runs. Its callback pumps messages through DoEvents,
+    ''' so a click or a close can arrive in the middle of the call.
+    ''' </summary>
+    Dim _operation_running As Boolean
+
     Dim _source_file As String
     Dim _target_file As String
     Dim _delta_file As String
@@ -222,9 +228,15 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
     ''' SecureDelta_SecureENCODE_Callback_Main during this call.
     ''' </summary>
     Public Sub Button_SecureENCODE_onClick(sender As Object, e As EventArgs) Handles Button_SecureENCODE.Click
+        If _operation_running Then Exit Sub
         ' Checks only for empty fields. Whether the files exist is left to the native call.
         If (Me.SourceFile_textBox.TextLength = 0) Or (Me.TargetFile_textBox.TextLength = 0) Or (Me.SecureDELTA_File_textBox.TextLength = 0) Then
             Error_MSG("No input files were specified!")
+            Exit Sub
+        End If
+
+        If SecureENCODE_FunctionHandle = 0 Then
+            Error_MSG("SecureENCODE x64 DLL Main Proc could not be found")
             Exit Sub
         End If
 
@@ -272,7 +284,9 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
 
 
         ' Call the SecureENCODE SDK main function
+        _operation_running = True
         Dim openResult As Integer = SecureENCODE_Main(_secureDELTA_encode)
+        _operation_running = False
 
         ' The raw value is shown. 0 means no error, and the negative values are listed in
         ' SD_SDK_SECURE_ENCODE_RETURN_ID_TYPE.
@@ -285,8 +299,14 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
     ''' SecureDelta_SecureDECODE_Callback_Main.
     ''' </summary>
     Public Sub Button_SecureDECODE_onClick(sender As Object, e As EventArgs) Handles Button_Decode.Click
+        If _operation_running Then Exit Sub
         If (Me.SourceFile_textBox.TextLength = 0) Or (Me.TargetFile_textBox.TextLength = 0) Or (Me.SecureDELTA_File_textBox.TextLength = 0) Then
             Error_MSG("No input files were specified!")
+            Exit Sub
+        End If
+
+        If SecureDECODE_FunctionHandle = 0 Then
+            Error_MSG("SecureDECODE x64 DLL Main Proc could not be found")
             Exit Sub
         End If
 
@@ -322,7 +342,9 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
         ReDim Preserve _secureDELTA_decode._wchr_publickey_path(560)
 
         ' Call the SecureDECODE SDK main function
+        _operation_running = True
         Dim openResult As Integer = SecureDECODE_Main(_secureDELTA_decode)
+        _operation_running = False
 
         ' Compare against SD_SDK_SECURE_DECODE_RETURN_ID_TYPE. Its codes differ from the encode
         ' codes from -4 on.
@@ -396,6 +418,11 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
 
         txtBoxSecureDECODE_Status.Text = dllMsg
 
+    End Sub
+
+    Private Sub OnFormClosingRequest(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' The libraries stay loaded until the running operation has returned from their code.
+        If _operation_running Then e.Cancel = True
     End Sub
 
     Private Sub OnFormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed

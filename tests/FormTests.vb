@@ -23,15 +23,16 @@ Public Class FormTests
     End Function
 
     ''' <summary>
-    ''' Clicks the button and hands the first window it opens to answer, which closes it.
+    ''' Clicks the button and hands each window it opens to answer, which closes it.
     ''' </summary>
     Private Sub ClickAndAnswer(buttonName As String, answer As Action(Of Form))
+        Dim answered As New List(Of Form)
         Using timer As New Timer With {.Interval = 50}
             AddHandler timer.Tick,
                 Sub()
-                    Dim shown = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(open) open IsNot form)
+                    Dim shown = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(open) open IsNot form AndAlso Not answered.Contains(open))
                     If shown IsNot Nothing Then
-                        timer.Stop()
+                        answered.Add(shown)
                         answer(shown)
                     End If
                 End Sub
@@ -41,17 +42,17 @@ Public Class FormTests
     End Sub
 
     ''' <summary>
-    ''' Clicks the button and returns the message box it shows, as "caption: text".
+    ''' Clicks the button and returns the message boxes it shows, each as "caption: text".
     ''' </summary>
     Private Function ClickForMessage(buttonName As String) As String
-        Dim message As String = Nothing
+        Dim messages As New List(Of String)
         ClickAndAnswer(buttonName,
             Sub(box)
                 Dim text = box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                message = box.Text & ": " & CStr(text.GetValue(box))
+                messages.Add(box.Text & ": " & CStr(text.GetValue(box)))
                 box.Close()
             End Sub)
-        Return message
+        Return String.Join(" | ", messages)
     End Function
 
     Private Function MakeFile(name As String, lines As Integer, changeEvery As Integer) As String
@@ -68,7 +69,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub Start_WithoutLibraries_StatusBoxesNameFolderAndError126()
+    Public Sub Start_WithoutLibraries_StatusBoxesNameFolderAndError126_ButtonsShowError()
         Dim started = Directory.GetCurrentDirectory()
         Directory.SetCurrentDirectory(folder)
         Try
@@ -84,6 +85,10 @@ Public Class FormTests
             Assert.Contains("GetLastError = 126", status)
             Assert.Contains(library & " x64 DLL Main Proc could not be found", status)
         Next
+
+        FillFields(Path.Combine(folder, "old.txt"), Path.Combine(folder, "new.txt"))
+        Assert.Equal("Error: SecureENCODE x64 DLL Main Proc could not be found", ClickForMessage("Button_SecureENCODE"))
+        Assert.Equal("Error: SecureDECODE x64 DLL Main Proc could not be found", ClickForMessage("Button_Decode"))
     End Sub
 
     <Fact>
@@ -148,6 +153,22 @@ Public Class FormTests
         Assert.Equal("Done!: SecureDECODE Action result: 0", ClickForMessage("Button_Decode"))
         Assert.Equal(original, File.ReadAllBytes(target))
         Assert.Equal(100, Find(Of ProgressBar)("ctrlProgressBar_Main").Value)
+    End Sub
+
+    <Fact>
+    Public Sub ClickOrCloseDuringEncode_IsIgnoredUntilItEnds()
+        Dim target = MakeFile("new.txt", 20000, 97)
+        FillFields(MakeFile("old.txt", 20000, 101), target)
+        form.BeginInvoke(
+            Sub()
+                Find(Of Button)("Button_Decode").PerformClick()
+                form.Close()
+            End Sub)
+        Assert.Equal("Done!: SecureENCODE Action result: 0", ClickForMessage("Button_SecureENCODE"))
+        Assert.Contains("SecureENCODE_SDK_DLL_x64.dll", File.ReadAllText("/proc/self/maps"))
+
+        form.Close()
+        Assert.True(form.IsDisposed)
     End Sub
 
     <Fact>
