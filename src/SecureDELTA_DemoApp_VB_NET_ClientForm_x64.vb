@@ -175,7 +175,7 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
     Public Delegate Function SecureDelta_SecureENCODE_Main(ByRef _sd_sdk_secure_encode_structure As SD_SDK_SecureENCODE_Struct_PARAM) As Integer
 
     ' SecureDELTA SecureENCODE callback function main function prototype
-    Public Delegate Function SecureDelta_SecureENCODE_Callback_Main_Type(ByVal _sd_sdk_secure_decode_structure As SD_SDK_SECURE_ENCODE_CALLBACK_STRUCT, ByVal p_sd_sdk_user_data As IntPtr) As Integer
+    Public Delegate Function SecureDelta_SecureENCODE_Callback_Main_Type(ByVal _sd_sdk_secure_encode_structure As SD_SDK_SECURE_ENCODE_CALLBACK_STRUCT, ByVal p_sd_sdk_user_data As IntPtr) As Integer
 
     ' SecureDELTA SecureDECODE main function prototype definition
     Public Delegate Function SecureDelta_SecureDECODE_Main(ByRef _sd_sdk_secure_decode_structure As SD_SDK_SecureDECODE_Struct_PARAM) As Integer
@@ -184,11 +184,11 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
     Public Delegate Function SecureDelta_SecureDECODE_Callback_Main_Type(ByVal _sd_sdk_secure_decode_structure As SD_SDK_SECURE_DECODE_CALLBACK_STRUCT, ByVal p_sd_sdk_user_data As IntPtr, ByVal HWnd As Int64) As Integer
 
     ' SecureENCODE callback function Main entry
-    Function SecureDelta_SecureENCODE_Callback_Main(ByVal _sd_sdk_secure_decode_structure As SD_SDK_SECURE_ENCODE_CALLBACK_STRUCT, ByVal p_sd_sdk_user_data As IntPtr) As Integer
+    Function SecureDelta_SecureENCODE_Callback_Main(ByVal _sd_sdk_secure_encode_structure As SD_SDK_SECURE_ENCODE_CALLBACK_STRUCT, ByVal p_sd_sdk_user_data As IntPtr) As Integer
         ' Set operation progress indicator
-        ctrlProgressBar_Action.Value = CInt(_sd_sdk_secure_decode_structure.dbl_operation_progress_indicator)
+        ctrlProgressBar_Action.Value = CInt(_sd_sdk_secure_encode_structure.dbl_operation_progress_indicator)
         ' Set Main progress indicator
-        ctrlProgressBar_Main.Value = CInt(_sd_sdk_secure_decode_structure.uint_main_progress_indicator)
+        ctrlProgressBar_Main.Value = CInt(_sd_sdk_secure_encode_structure.uint_main_progress_indicator)
         ' Update GUI
         Application.DoEvents()
         ' Return
@@ -285,12 +285,12 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
 
         ' Call the SecureENCODE SDK main function
         _operation_running = True
-        Dim openResult As Integer = SecureENCODE_Main(_secureDELTA_encode)
+        Dim actionResult As Integer = SecureENCODE_Main(_secureDELTA_encode)
         _operation_running = False
 
         ' The raw value is shown. 0 means no error, and the negative values are listed in
         ' SD_SDK_SECURE_ENCODE_RETURN_ID_TYPE.
-        MsgBox("SecureENCODE Action result: " + CStr(openResult), MsgBoxStyle.OkOnly, "Done!")
+        MsgBox("SecureENCODE Action result: " + CStr(actionResult), MsgBoxStyle.OkOnly, "Done!")
 
     End Sub
 
@@ -343,23 +343,23 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
 
         ' Call the SecureDECODE SDK main function
         _operation_running = True
-        Dim openResult As Integer = SecureDECODE_Main(_secureDELTA_decode)
+        Dim actionResult As Integer = SecureDECODE_Main(_secureDELTA_decode)
         _operation_running = False
 
         ' Compare against SD_SDK_SECURE_DECODE_RETURN_ID_TYPE. Its codes differ from the encode
         ' codes from -4 on.
-        MsgBox("SecureDECODE Action result: " + CStr(openResult), MsgBoxStyle.OkOnly, "Done!")
+        MsgBox("SecureDECODE Action result: " + CStr(actionResult), MsgBoxStyle.OkOnly, "Done!")
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles BrowseBtn_Source.Click
+    Private Sub BrowseBtn_Source_Click(sender As Object, e As EventArgs) Handles BrowseBtn_Source.Click
         ' Any result other than Cancel is taken as a pick.
         If OpenFileDialog1.ShowDialog <> windows.forms.DialogResult.Cancel Then
             SourceFile_textBox.Text = OpenFileDialog1.FileName
         End If
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles BrowseBtn_Target.Click
+    Private Sub BrowseBtn_Target_Click(sender As Object, e As EventArgs) Handles BrowseBtn_Target.Click
         ' Same dialog as for the source, so it starts from the last picked file.
         If OpenFileDialog1.ShowDialog <> windows.forms.DialogResult.Cancel Then
             TargetFile_textBox.Text = OpenFileDialog1.FileName
