@@ -24,8 +24,8 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
     End Sub
 
     ''' <summary>
-    ''' Set once in OnFormLoad. Zero when loading failed, and OnFormClosed frees only nonzero
-    ''' handles.
+    ''' Set once in OnFormLoad. Zero when loading failed, and OnFormClosedFreeLibraries frees only
+    ''' nonzero handles.
     ''' </summary>
     Dim SecureENCODE_LibraryHandle As IntPtr
     Dim SecureENCODE_FunctionHandle As IntPtr
@@ -425,7 +425,7 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
         If _operation_running Then e.Cancel = True
     End Sub
 
-    Private Sub OnFormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub OnFormClosedFreeLibraries(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         ' unload the DLL
         If (SecureENCODE_LibraryHandle <> 0) Then
             ' Freed on FormClosed, after which no button handler can call into the library.
