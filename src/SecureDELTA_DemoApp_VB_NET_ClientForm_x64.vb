@@ -267,20 +267,20 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
         ' to fill the fixed path field, and the trailing zeros end the string on the native side.
         ' For example, "C:\a.exe" gives 16 bytes followed by zeros. A longer encoding is cut to
         ' fit.
-        ReDim Preserve _secureDELTA_encode._wchr_sourcefile_path(560)
+        ReDim Preserve _secureDELTA_encode._wchr_sourcefile_path(_SD_SDK_MAXPATH_ * 2)
         ' Output unicode target file
         _secureDELTA_encode._wchr_new_targetfile_path = System.Text.Encoding.Unicode.GetBytes(Me.TargetFile_textBox.Text)
-        ReDim Preserve _secureDELTA_encode._wchr_new_targetfile_path(560)
+        ReDim Preserve _secureDELTA_encode._wchr_new_targetfile_path(_SD_SDK_MAXPATH_ * 2)
         ' Output SecureDELTA file
         _secureDELTA_encode._wchr_securedelta_path = System.Text.Encoding.Unicode.GetBytes(Me.SecureDELTA_File_textBox.Text)
-        ReDim Preserve _secureDELTA_encode._wchr_securedelta_path(560)
+        ReDim Preserve _secureDELTA_encode._wchr_securedelta_path(_SD_SDK_MAXPATH_ * 2)
         ' Custom version string info custom string - Source file 
         _secureDELTA_encode._wchr_versionSource = System.Text.Encoding.Unicode.GetBytes("v.1.101.200")
         ' "v.1.101.200" is 11 characters, or 22 bytes, and the rest of the 64-byte field is zero.
-        ReDim Preserve _secureDELTA_encode._wchr_versionSource(64)
+        ReDim Preserve _secureDELTA_encode._wchr_versionSource(_SD_SDK_MAX_VER_ * 2)
         ' Custom version string info custom string - Target file 
         _secureDELTA_encode._wchr_versionTarget = System.Text.Encoding.Unicode.GetBytes("v.2.201.100")
-        ReDim Preserve _secureDELTA_encode._wchr_versionTarget(64)
+        ReDim Preserve _secureDELTA_encode._wchr_versionTarget(_SD_SDK_MAX_VER_ * 2)
 
 
         ' Call the SecureENCODE SDK main function
@@ -329,17 +329,17 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
         _secureDELTA_decode._wchr_sourcefile_path = System.Text.Encoding.Unicode.GetBytes(Me.SourceFile_textBox.Text)
         ' Same padding rule as the encode paths: zero-filled to the fixed field, and cut if
         ' longer.
-        ReDim Preserve _secureDELTA_decode._wchr_sourcefile_path(560)
+        ReDim Preserve _secureDELTA_decode._wchr_sourcefile_path(_SD_SDK_MAXPATH_ * 2)
         ' Output unicode target file
         _secureDELTA_decode._wchr_new_targetfile_path = System.Text.Encoding.Unicode.GetBytes(Me.TargetFile_textBox.Text)
-        ReDim Preserve _secureDELTA_decode._wchr_new_targetfile_path(560)
+        ReDim Preserve _secureDELTA_decode._wchr_new_targetfile_path(_SD_SDK_MAXPATH_ * 2)
         ' Output SecureDELTA file
         _secureDELTA_decode._wchr_securedelta_path = System.Text.Encoding.Unicode.GetBytes(Me.SecureDELTA_File_textBox.Text)
-        ReDim Preserve _secureDELTA_decode._wchr_securedelta_path(560)
+        ReDim Preserve _secureDELTA_decode._wchr_securedelta_path(_SD_SDK_MAXPATH_ * 2)
         ' Output custom publickey path
         _secureDELTA_decode._wchr_publickey_path = System.Text.Encoding.Unicode.GetBytes(PublicKey_Folder_TextBox.Text)
         ' The public key folder is padded like the file paths. It is not checked before the call.
-        ReDim Preserve _secureDELTA_decode._wchr_publickey_path(560)
+        ReDim Preserve _secureDELTA_decode._wchr_publickey_path(_SD_SDK_MAXPATH_ * 2)
 
         ' Call the SecureDECODE SDK main function
         _operation_running = True
