@@ -1,10 +1,5 @@
 Option Explicit On
-Imports System.ComponentModel
-Imports System.Threading.Thread
-Imports System.ApplicationException
-Imports System.IO
 Imports System.Runtime.InteropServices
-Imports System.Text
 
 Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
     ''' <summary>
