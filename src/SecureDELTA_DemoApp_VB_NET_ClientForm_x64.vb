@@ -383,7 +383,6 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
         ' Runs even when the library did not load, so the status then reports both the load and
         ' the lookup as failed.
         SecureENCODE_FunctionHandle = NativeMethods.GetProcAddress(SecureENCODE_LibraryHandle, SecureENCODE_DLL_Main_Function_)
-        Marshal.GetLastWin32Error()
         If SecureENCODE_FunctionHandle = 0 Then
             dllMsg = dllMsg + Environment.NewLine + "SecureENCODE x64 DLL Main Proc could not be found"
         Else
@@ -404,7 +403,6 @@ Public Class SecureDELTA_DemoApp_VB_NET_ClientForm_x64
         End If
 
         SecureDECODE_FunctionHandle = NativeMethods.GetProcAddress(SecureDECODE_LibraryHandle, SecureDECODE_DLL_Main_Function_)
-        Marshal.GetLastWin32Error()
         If SecureDECODE_FunctionHandle = 0 Then
             dllMsg = dllMsg + Environment.NewLine + "SecureDECODE x64 DLL Main Proc could not be found"
         Else
